@@ -1,0 +1,60 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents optUS2003 As System.Windows.Forms.RadioButton
+    Friend WithEvents chkEmail As System.Windows.Forms.CheckBox
+    Friend WithEvents chkFax As System.Windows.Forms.CheckBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents txtTo As System.Windows.Forms.TextBox
+    Friend WithEvents btnEmailDetails As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents chkWeb As System.Windows.Forms.CheckBox
+    Friend WithEvents chkFTP As System.Windows.Forms.CheckBox
+    Friend WithEvents btnFax As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents txtFax As System.Windows.Forms.TextBox
+    Friend WithEvents optDoc As System.Windows.Forms.RadioButton
+    Friend WithEvents optPDF As System.Windows.Forms.RadioButton
+    Friend WithEvents optXML As System.Windows.Forms.RadioButton
+    Friend WithEvents optHTML As System.Windows.Forms.RadioButton
+    Friend WithEvents gbTransactions As System.Windows.Forms.GroupBox
+    Friend WithEvents gbAutoRun As System.Windows.Forms.GroupBox
+    Friend WithEvents gbFax As System.Windows.Forms.GroupBox
+    Friend WithEvents gbEmail As System.Windows.Forms.GroupBox
+    Friend WithEvents gbColumns As System.Windows.Forms.GroupBox
+    Friend WithEvents btnFTP As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents btnWeb As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents lblFTP As System.Windows.Forms.Label
+    Friend WithEvents lblWeb As System.Windows.Forms.Label
+    Friend WithEvents ttfrmMain As System.Windows.Forms.ToolTip
+    Friend WithEvents pdFax As System.Windows.Forms.PrintDialog
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents grpFilterQBCompany As System.Windows.Forms.GroupBox
+    Friend WithEvents cmbSavedReportNames As Infragistics.Win.UltraWinGrid.UltraCombo
+    Friend WithEvents grdSavedRpts As Infragistics.Win.UltraWinGrid.UltraGrid
+    Friend WithEvents btnDD As System.Windows.Forms.Button
+    Friend WithEvents lblSelectedRpt As System.Windows.Forms.Label
+    Friend WithEvents chkClass As System.Windows.Forms.CheckBox
+    Friend WithEvents cboClasses As System.Windows.Forms.ComboBox
+    Friend WithEvents GroupBox11 As System.Windows.Forms.GroupBox
+    Friend WithEvents chkList As System.Windows.Forms.CheckBox
+    Friend WithEvents btnList As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents chklCustomer As System.Windows.Forms.CheckedListBox
+    Friend WithEvents chklEmployee As System.Windows.Forms.CheckedListBox
+    Friend WithEvents chklVendor As System.Windows.Forms.CheckedListBox
+    Friend WithEvents btnListDD As Infragistics.Win.Misc.UltraButton
+    Friend WithEvents optCA2006 As System.Windows.Forms.RadioButton
+    Friend WithEvents optUS2006 As System.Windows.Forms.RadioButton
+    Friend WithEvents MAPISession As AxMSMAPI.AxMAPISession
+    Friend WithEvents MAPIMessages As AxMSMAPI.AxMAPIMessages
+    Friend WithEvents optCA2007 As System.Windows.Forms.RadioButton
+    Friend WithEvents optUS2007 As System.Windows.Forms.RadioButton
+    Friend WithEvents stMain As System.Windows.Forms.StatusStrip
+    Friend WithEvents ToolStripStatusLabel As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents optCA2008 As System.Windows.Forms.RadioButton
+    Friend WithEvents optUS2008 As System.Windows.Forms.RadioButton
+    Friend WithEvents cmdServerSettings As Infragistics.Win.Misc.UltraButton
+
+End Class

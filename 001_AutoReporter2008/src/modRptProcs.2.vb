@@ -4,7 +4,7 @@ Imports System.Data.OleDb
 Imports Word = Microsoft.Office.Interop.Word
 
 Partial Module modRptProcs
-    Private Function funCreateDOCFile(ByVal strCompanyName As String, ByVal strCompanyPath As String, _
+    Friend Function funCreateDOCFile(ByVal strCompanyName As String, ByVal strCompanyPath As String, _
                                         ByRef objReptRet As Object, ByVal strFilePath As String) As Boolean
         ' ***************************************************************
         '  Purpose:      Create a DOC style report.

@@ -3,7 +3,7 @@ Option Explicit On
 
 Imports Microsoft.Win32
 
-Module mdlProcs
+Public Module mdlProcs
     Public Sub gp_SetTabs(ByVal ctrl As Infragistics.Win.UltraWinTabControl.UltraTabControl)
         'Sets tabs  display properties of the specified tabcontorls
         ctrl.DrawFilter = New NoFocusRect

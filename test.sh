@@ -22,6 +22,6 @@ if [ -z "${DISPLAY:-}" ]; then
   sleep 1
 fi
 
-dotnet build AutoReporter2008.slnx
+dotnet build AutoReporter2008.slnx -nologo -clp:ErrorsOnly
 mono "${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe" \
   tests/bin/Debug/net48/Tests.dll -parallel none

@@ -11,7 +11,6 @@ Namespace Infragistics.Win
     End Enum
 
     <Flags()> Public Enum DrawPhase
-        None = 0
         AfterDrawFocus = 1
     End Enum
 
@@ -50,12 +49,10 @@ End Namespace
 Namespace Infragistics.Win.UltraWinTabControl
 
     Public Enum UltraTabControlStyle
-        [Default]
         Office2003
     End Enum
 
     Public Enum ViewStyle
-        [Default]
         Office2003
     End Enum
 

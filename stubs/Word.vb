@@ -2,8 +2,6 @@
 ' finds Application by its ProgId. A document keeps its paragraphs with their font and alignment, turns
 ' them into a table, and SaveAs writes it as plain text, one line per paragraph or table row: size, bold,
 ' alignment and shading, then the cells separated by tabs.
-Imports System.Runtime.InteropServices
-
 Namespace Microsoft.Office.Interop.Word
 
     Public Enum WdParagraphAlignment
@@ -26,7 +24,7 @@ Namespace Microsoft.Office.Interop.Word
         End Function
     End Class
 
-    <ProgId("Word.Application")> Public Class Application
+    <System.Runtime.InteropServices.ProgId("Word.Application")> Public Class Application
         Public ReadOnly Property Documents As New Documents
 
         Public Sub Quit()

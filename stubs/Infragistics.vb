@@ -11,7 +11,7 @@ Namespace Infragistics.Win
     End Enum
 
     <Flags()> Public Enum DrawPhase
-        AfterDrawFocus = 1
+        BeforeDrawFocus = 1
     End Enum
 
     Public Class UIElementDrawParams
@@ -60,7 +60,7 @@ Namespace Infragistics.Win.UltraWinTabControl
     ''' A tab control that draws its own tabs: the selected one as a gradient of ActiveTabAppearance,
     ''' the one under the mouse from HotTrackAppearance when hot tracking is on, the rest in
     ''' TabHeaderAreaAppearance.BackColor. The selected tab gets a focus rectangle unless the draw
-    ''' filter handles the AfterDrawFocus phase.
+    ''' filter handles the BeforeDrawFocus phase.
     ''' </summary>
     Public Class UltraTabControl
         Inherits TabControl
@@ -100,8 +100,8 @@ Namespace Infragistics.Win.UltraWinTabControl
 
             If e.Index = SelectedIndex Then
                 Dim params As New UIElementDrawParams
-                If DrawFilter Is Nothing OrElse (DrawFilter.GetPhasesToFilter(params) And DrawPhase.AfterDrawFocus) = 0 _
-                    OrElse Not DrawFilter.DrawElement(DrawPhase.AfterDrawFocus, params) Then
+                If DrawFilter Is Nothing OrElse (DrawFilter.GetPhasesToFilter(params) And DrawPhase.BeforeDrawFocus) = 0 _
+                    OrElse Not DrawFilter.DrawElement(DrawPhase.BeforeDrawFocus, params) Then
                     ControlPaint.DrawFocusRectangle(e.Graphics, Rectangle.Inflate(rect, -2, -2))
                 End If
             End If

@@ -25,9 +25,16 @@ Namespace Microsoft.Office.Interop.Word
     End Class
 
     <System.Runtime.InteropServices.ProgId("Word.Application")> Public Class Application
+        ''' <summary>Instances started and not yet quit, as Word processes stay running until Quit.</summary>
+        Public Shared Running As Integer
         Public ReadOnly Property Documents As New Documents
 
-        Public Sub Quit()
+        Public Sub New()
+            Running += 1
+        End Sub
+
+        Public Sub Quit(Optional ByVal SaveChanges As Object = Nothing)
+            Running -= 1
         End Sub
     End Class
 

@@ -2,6 +2,7 @@ Imports System.IO
 Imports System.Reflection
 Imports AutoReporter2008
 Imports QBFC5Lib
+Imports Word = Microsoft.Office.Interop.Word
 
 Public Class AutoReporterTests
 
@@ -30,7 +31,7 @@ Public Class AutoReporterTests
     End Function
 
     Private Shared Function NewReport(ByVal strBasis As String) As ReportRet
-        Dim rpt As New ReportRet With {.NumRows = New QBValue(6), .NumColumns = New QBValue(3), .ReportData = New ReportData,
+        Dim rpt As New ReportRet With {.NumRows = New QBValue(7), .NumColumns = New QBValue(3), .ReportData = New ReportData,
             .ReportTitle = New QBValue("Profit & Loss"), .ReportSubtitle = New QBValue("January 1, 2008")}
         If strBasis IsNot Nothing Then rpt.ReportBasis = New QBValue(strBasis)
         For Each strTitle As String In {"Name", "Qty", "Amount"}
@@ -40,8 +41,9 @@ Public Class AutoReporterTests
         Next
         With rpt.ReportData.ORReportDataList
             .Add(New ORReportData With {.ortype = ENORReportData.orrdTextRow, .TextRow = New TextValue With {.value = New QBValue("Income")}})
-            .Add(New ORReportData With {.ortype = ENORReportData.orrdDataRow, .DataRow = Cols("Sales", "3", "300")})
+            .Add(New ORReportData With {.ortype = ENORReportData.orrdDataRow, .DataRow = Cols("Sales, retail", "3", "300")})
             .Add(New ORReportData With {.ortype = ENORReportData.orrdDataRow, .DataRow = Cols("Fees", Nothing, "50")})
+            .Add(New ORReportData With {.ortype = ENORReportData.orrdDataRow, .DataRow = Cols()})
             .Add(New ORReportData With {.ortype = ENORReportData.orrdSubtotalRow, .SubtotalRow = Cols("Total Income", Nothing, "350")})
             .Add(New ORReportData With {.ortype = ENORReportData.orrdTotalRow, .TotalRow = Cols("Net", Nothing, "350")})
             .Add(New ORReportData With {.ortype = ENORReportData.orrdBlankRow})
@@ -73,11 +75,12 @@ Public Class AutoReporterTests
         Next
         Assert.Equal({"8 regular wdAlignParagraphLeft 13421772", "Name", "Qty", "Amount"}, lines(4))
         Assert.Equal({"8 bold wdAlignParagraphLeft 0", "Income"}, lines(5))
-        Assert.Equal({"8 regular wdAlignParagraphLeft 0", "Sales", "3", "300"}, lines(6))
+        Assert.Equal({"8 regular wdAlignParagraphLeft 0", "Sales, retail", "3", "300"}, lines(6))
         Assert.Equal({"8 regular wdAlignParagraphLeft 0", "Fees", "", "50"}, lines(7))
-        Assert.Equal({"8 bold wdAlignParagraphLeft 0", "Total Income", "", "350"}, lines(8))
-        Assert.Equal({"8 bold wdAlignParagraphLeft 0", "Net", "", "350"}, lines(11))
-        Assert.Equal(15, lines.Length)
+        Assert.Equal({"8 regular wdAlignParagraphLeft 0", ""}, lines(8))
+        Assert.Equal({"8 bold wdAlignParagraphLeft 0", "Total Income", "", "350"}, lines(9))
+        Assert.Equal({"8 bold wdAlignParagraphLeft 0", "Net", "", "350"}, lines(12))
+        Assert.Equal(16, lines.Length)
     End Sub
 
     <Theory>
@@ -107,11 +110,23 @@ Public Class AutoReporterTests
     End Sub
 
     <Fact>
-    Public Sub UnreadableRowCountSavesNothing()
+    Public Sub UnreadableRowCountSavesNothingAndQuitsWord()
+        Dim intRunning As Integer = Word.Application.Running
         Dim rpt As ReportRet = NewReport("Accrual")
         rpt.NumRows = Nothing
         Dim blnResult As Boolean = True
         Assert.Null(WriteDoc(rpt, blnResult))
         Assert.False(blnResult)
+        Assert.Equal(intRunning, Word.Application.Running)
+    End Sub
+
+    <Fact>
+    Public Sub FailedSaveQuitsWord()
+        Dim intRunning As Integer = Word.Application.Running
+        Using closer As New BoxCloser
+            Assert.False(modRptProcs.funCreateDOCFile("Acme Ltd", "/data/acme.qbw", NewReport("Accrual"), "/no/such/folder/report.doc"))
+            Assert.Contains("Error", closer.Captions)
+        End Using
+        Assert.Equal(intRunning, Word.Application.Running)
     End Sub
 End Class

@@ -49,7 +49,7 @@ Partial Module modRptProcs
 
         Try
             ' Word is started late-bound. This instance is closed with Quit once the document is
-            ' saved.
+            ' saved, or when the report cannot be written.
             objApp = CreateObject("Word.Application")
             objDoc = objApp.Documents.Add(DocumentType:=0)
 
@@ -57,14 +57,16 @@ Partial Module modRptProcs
 
             'Store the total row and column count in our variables
             Try
-                ' If the report gives no row or column count, the function returns False before
-                ' any text is written.
+                ' If the report gives no row or column count, the function closes Word and returns
+                ' False before any text is written.
                 intDataRowCount = objReptRet.NumRows.GetValue
                 intAmountCol = objReptRet.NumColumns.GetValue
 
                 If intAmountCol <= 0 Then intAmountCol = 1
             Catch
                 funCreateDOCFile = False
+                objDoc.Close()
+                objApp.Quit()
                 Exit Function
             End Try
 
@@ -135,30 +137,30 @@ Partial Module modRptProcs
                     .Append(vbCr)
                     intRowPos += 1
 
-                    'Create the column headers in a comma delimited form to input into range
+                    'Create the column headers in a tab delimited form to input into range
                     For intCount = 0 To objReptRet.ColDescList.Count
                         Try
                             For intCount1 = 0 To objReptRet.ColDescList.GetAt(intCount).ColTitleList.Count - 1
                                 Try
-                                    'in case there is no data in the column the code below will capture the error and insert a comma
+                                    'in case there is no data in the column the code below will capture the error and insert a tab
                                     If objReptRet.ColDescList.GetAt(intCount).ColTitleList.GetAt(intCount1).value Is Nothing Then
-                                        .Append(",")
+                                        .Append(vbTab)
                                     Else
-                                        ' Each column title is followed by a comma. Missing or
-                                        ' unreadable titles still add a comma so the header fields
+                                        ' Each column title is followed by a tab. Missing or
+                                        ' unreadable titles still add a tab so the header fields
                                         ' stay aligned with the data columns.
                                         .Append(objReptRet.ColDescList.GetAt(intCount).ColTitleList.GetAt(intCount1).value.GetValue)
-                                        .Append(",")
+                                        .Append(vbTab)
                                     End If
                                 Catch
-                                    .Append(",")
+                                    .Append(vbTab)
                                 End Try
                             Next intCount1
                         Catch
                         End Try
                     Next intCount
-                    'remove last comma
-                    .Remove(.Length - 1, 1)
+                    'remove last tab
+                    If .Chars(.Length - 1) = vbTab Then .Remove(.Length - 1, 1)
 
                     ' The column header paragraph is later set to 8 point and not bold.
                     intPos3 += 1
@@ -168,7 +170,7 @@ Partial Module modRptProcs
                     intRowPos += 1
 
                     'This for..next loop will process through all the data and separate each column 
-                    'by a comma which we'll use when we convert text to table range
+                    'by a tab which we'll use when we convert text to table range
                     If objReptRet.ReportData IsNot Nothing Then
                         objReportDataList = objReptRet.ReportData.ORReportDataList
 
@@ -214,11 +216,11 @@ Partial Module modRptProcs
                                                         ' This pads skipped column IDs with empty fields so
                                                         ' the value lands in its own column. For example, if
                                                         ' the previous colID was 1 and this one is 4, the
-                                                        ' loop adds 2 commas. With the comma already written
+                                                        ' loop adds 2 tabs. With the tab already written
                                                         ' after column 1, the value becomes the 4th field.
                                                         If lngCurrentColumn - lngNextColumn > 1 Then
                                                             For intSepSpacing = 1 To lngCurrentColumn - lngNextColumn - 1
-                                                                .Append(",")
+                                                                .Append(vbTab)
                                                             Next
                                                         End If
                                                         lngNextColumn = lngCurrentColumn
@@ -229,21 +231,22 @@ Partial Module modRptProcs
                                                             strColData = " "
                                                         End If
                                                         .Append(strColData)
-                                                        .Append(",")
+                                                        .Append(vbTab)
                                                     Catch
                                                         ' A column that fails to read still writes a
                                                         ' separator, so the following columns are not pulled
                                                         ' one cell to the left.
-                                                        .Append(",")
+                                                        .Append(vbTab)
                                                     End Try
                                                 Next
 
                                             End If
                                         Catch
                                         End Try
-                                        ' This strips the trailing comma so Word does not create
-                                        ' an extra empty cell at the end of the row.
-                                        .Remove(.Length - 1, 1)
+                                        ' This strips the trailing tab so Word does not create
+                                        ' an extra empty cell at the end of the row. A row that
+                                        ' wrote nothing keeps the paragraph mark before it.
+                                        If .Chars(.Length - 1) = vbTab Then .Remove(.Length - 1, 1)
 
                                         intPos5 += 1
                                         ReDim Preserve aryPos5(intPos5)
@@ -265,9 +268,9 @@ Partial Module modRptProcs
                                                     ' A negative or zero upper bound runs this loop zero
                                                     ' times, so adjacent IDs need no If. With
                                                     ' lngNextColumn at 0 and a first colID of 1, no
-                                                    ' comma is added.
+                                                    ' tab is added.
                                                     For intSepSpacing = 1 To lngCurrentColumn - 1 - lngNextColumn
-                                                        .Append(",")
+                                                        .Append(vbTab)
                                                     Next
                                                     lngNextColumn = lngCurrentColumn
 
@@ -275,13 +278,13 @@ Partial Module modRptProcs
                                                     ' check. A missing value throws, and the Catch
                                                     ' leaves the row cut short at that column.
                                                     .Append(objReportDataList.GetAt(intCount).SubtotalRow.ColDataList.GetAt(intCount2).value.GetValue)
-                                                    .Append(",")
+                                                    .Append(vbTab)
 
                                                 Next
                                             End If
                                         Catch
                                         End Try
-                                        .Remove(.Length - 1, 1)
+                                        If .Chars(.Length - 1) = vbTab Then .Remove(.Length - 1, 1)
 
                                         intPos6 += 1
                                         ReDim Preserve aryPos6(intPos6)
@@ -310,21 +313,21 @@ Partial Module modRptProcs
 
                                                     lngCurrentColumn = objReportDataList.GetAt(intCount).TotalRow.ColDataList.GetAt(intCount2).colID.GetValue
                                                     For intSepSpacing = 1 To lngCurrentColumn - 1 - lngNextColumn
-                                                        .Append(",")
+                                                        .Append(vbTab)
                                                     Next
                                                     lngNextColumn = lngCurrentColumn
 
                                                     ' Like the subtotal rows, a failing total value ends
-                                                    ' the row early. The trailing comma is still
+                                                    ' the row early. The trailing tab is still
                                                     ' stripped below.
                                                     .Append(objReportDataList.GetAt(intCount).TotalRow.ColDataList.GetAt(intCount2).value.GetValue)
-                                                    .Append(",")
+                                                    .Append(vbTab)
 
                                                 Next
                                             End If
                                         Catch
                                         End Try
-                                        .Remove(.Length - 1, 1)
+                                        If .Chars(.Length - 1) = vbTab Then .Remove(.Length - 1, 1)
 
                                         intPos7 += 1
                                         ReDim Preserve aryPos7(intPos7)
@@ -442,7 +445,7 @@ Partial Module modRptProcs
                 End If
 
                 'Convert delimited text into table
-                objDoc.Range.ConvertToTable(Separator:=",", Format:=Word.WdTableFormat.wdTableFormatProfessional, ApplyBorders:=False)
+                objDoc.Range.ConvertToTable(Separator:=vbTab, Format:=Word.WdTableFormat.wdTableFormatProfessional, ApplyBorders:=False)
 
                 ' Rows 1 to 4 are always single-field lines. Without name or path they are the
                 ' date, title, subtitle and the blank line, and merging lets the text span the
@@ -490,6 +493,8 @@ Partial Module modRptProcs
             ' This passes the error to the shared handler after the user has seen the message.
             g_subHandleExp("funCreateDOCFile", excError)
             funCreateDOCFile = False
+            ' Word is quit here too, without saving, so a failed save leaves no instance running.
+            If objApp IsNot Nothing Then objApp.Quit(SaveChanges:=False)
         Finally
             ' This runs on every exit, including the early Exit Function after the count failure,
             ' so the wait cursor is always reset.

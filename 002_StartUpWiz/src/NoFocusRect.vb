@@ -16,6 +16,6 @@ Public Class NoFocusRect   : Implements Infragistics.Win.IUIElementDrawFilter
     ''' Only the focus phase is filtered, so all other drawing is unaffected.
     ''' </summary>
     Function GetPhasesToFilter(ByRef drawParams As Infragistics.Win.UIElementDrawParams) As Infragistics.Win.DrawPhase Implements Infragistics.Win.IUIElementDrawFilter.GetPhasesToFilter
-        Return Infragistics.Win.DrawPhase.AfterDrawFocus
+        Return Infragistics.Win.DrawPhase.BeforeDrawFocus
     End Function
 End Class

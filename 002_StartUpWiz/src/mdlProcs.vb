@@ -51,7 +51,7 @@ Public Module mdlProcs
             .ulFlags = BIF_RETURNONLYFSDIRS
         End With
         intRC = SHBrowseForFolder(Browse_For_Folder)
-        ' On cancel the result is 0 and tmpPath is returned as 512 spaces, not an empty string.
+        ' On cancel the result is 0 and an empty string is returned.
         If intRC Then
             intRC = SHGetPathFromIDList(intRC, tmpPath)
             If intRC Then
@@ -62,6 +62,8 @@ Public Module mdlProcs
             Else
                 tmpPath = ""
             End If
+        Else
+            tmpPath = ""
         End If
 
         OpenFolderDialog = tmpPath

@@ -7,7 +7,6 @@ Namespace Infragistics.Win
     Public Enum DefaultableBoolean
         [Default]
         [True]
-        [False]
     End Enum
 
     <Flags()> Public Enum DrawPhase

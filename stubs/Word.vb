@@ -11,7 +11,6 @@ Namespace Microsoft.Office.Interop.Word
     End Enum
 
     Public Enum WdTableFormat
-        wdTableFormatNone
         wdTableFormatProfessional
     End Enum
 
